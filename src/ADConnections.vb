@@ -6,8 +6,8 @@ Imports System.Diagnostics
 Imports System.Security
 Imports System.Security.Cryptography
 
-Imports SharedFunctions.DLLModule
-Imports SharedFunctions.DBFunctions
+Imports MODADCONNECTIONS.DLLModule
+Imports MODADCONNECTIONS.DBFunctions
 
 Public Class ADConnections
 
@@ -81,7 +81,7 @@ Public Class ADConnections
     End Sub
     Private Sub Find_Now()
 
-        GridFind.DataSource = DTConnections
+        GridFind.DataSource = sdtMyConnections
         With GridFind.ColumnHeadersDefaultCellStyle
             .BackColor = Color.Navy
             .ForeColor = Color.White
@@ -113,8 +113,8 @@ Public Class ADConnections
                     Continue For
                 End If
                 If Trim(GridFind.Rows(i).Cells("connname").Value) = sConnFileName Then
-                    ' Selecting a row does not move CurrentRow, and ConnectMe reads CurrentRow
-                    ' rather than this highlight.
+                    ' Made current as well, since ConnectMe reads CurrentRow.
+                    GridFind.CurrentCell = GridFind.Rows(i).Cells("connname")
                     GridFind.Rows(i).Selected = True
                 End If
             Next

@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic
 Imports System.Data.SqlClient
 Imports System.Data
 Imports System
-Module DLLModule
+Public Module DLLModule
     Public seSolutionsId As String = ""
     Public sSelectConnection As Boolean = False
     Public sisCallObj As Boolean = False
