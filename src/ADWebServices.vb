@@ -4,12 +4,14 @@ Imports System.Text
 Imports System.IO
 Imports System.Web
 Module ADWebServices
+    ' The SMS gateway's address; a run or a test points it at a gateway on this machine.
+    Public sSMSGatewayUrl As String = "http://www.outreach.pk/api/sendsms.php/sendsms/url"
     Function eMailForgetPassword(ByVal m_userid) As String
         Return "eMail Err!"
     End Function
     Function SendSMS(ByVal m_smsno, ByVal m_mask, ByVal m_message) As String
         Dim writer As StreamWriter = Nothing
-        Dim burl As String = "http://www.outreach.pk/api/sendsms.php/sendsms/url"
+        Dim burl As String = sSMSGatewayUrl
         Dim cnt As Integer
         Dim output As String = ""
         Dim outmsg As String = ""
