@@ -35,7 +35,7 @@ Public Class ADConnections
             Case Keys.Enter
                 ' Compares the exact type name only, so subclasses such as MaskedTextBox are not
                 ' converted to Tab.
-                Dim mycontrol As String = Me.ActiveControl.GetType.Name.Trim.ToString.ToUpper
+                Dim mycontrol As String = Me.ActiveControl?.GetType.Name.Trim.ToString.ToUpper
                 If mycontrol = "TextBox".ToUpper Then
                     SendKeys.Send("{tab}")
                     Return True
@@ -149,13 +149,14 @@ Public Class ADConnections
         End If
 
         ' Cleared first so a null name in the current row ends in the message below. A blank
-        ' non-null name exits without a message but still leaves this empty.
+        ' non-null name gets the same message and also leaves this empty.
         sConnFileName = ""
 
         If GridFind.RowCount > 0 Then
             If GridFind.CurrentRow.Index >= 0 Then
                 If Not IsDBNull(GridFind.CurrentRow.Cells("connname").Value) Then
                     If Len(Trim(GridFind.CurrentRow.Cells("connname").Value)) <= 0 Then
+                        MsgBox("Invalid Selection .............")
                         Exit Sub
                     End If
                     sConnFileName = Trim(GridFind.CurrentRow.Cells("connname").Value)

@@ -18,7 +18,7 @@ Module ADWebServices
         cnt = 0
         outmsg = HttpUtility.UrlEncode(m_message)
         Dim data As String = ""
-        data = "id=YOUR_SMS_ID&pass=YOUR_SMS_PASSWORD&mask=" & m_mask & "&to=" & m_smsno & "&lang=English&msg=" & outmsg & "&type=xml"
+        data = "id=YOUR_SMS_ID&pass=YOUR_SMS_PASSWORD&mask=" & HttpUtility.UrlEncode(m_mask) & "&to=" & HttpUtility.UrlEncode(m_smsno) & "&lang=English&msg=" & outmsg & "&type=xml"
         Dim request As HttpWebRequest = WebRequest.Create(burl)
         request.Method = "POST"
         request.ContentLength = Encoding.UTF8.GetByteCount(data)

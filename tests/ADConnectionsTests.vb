@@ -15,12 +15,19 @@ Public Class ADConnectionsTests
         Return dialog
     End Function
 
-    <Fact>
-    Public Sub SelectReturnsThePreselectedConnection()
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub SelectOrEnterReturnsThePreselectedConnection(ByVal pressEnter As Boolean)
         Dim title As String = ""
         ShowDialogAnd("Branch Lahore", Sub(dialog)
                                            title = dialog.Text
-                                           dialog.BtnConnect.PerformClick()
+                                           If pressEnter Then
+                                               ' Enter as a key-down message (&H100), sent while no control is active yet.
+                                               dialog.PreProcessMessage(Message.Create(dialog.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero))
+                                           Else
+                                               dialog.BtnConnect.PerformClick()
+                                           End If
                                        End Sub)
         Assert.Equal("CONNECTIONS -- Ver. 1.0.0.0", title)
         Assert.Equal("Branch Lahore", sConnFileName)
@@ -44,6 +51,8 @@ Public Class ADConnectionsTests
         Dim stillOpen As Boolean
         ShowDialogAnd("", Sub(dialog)
                               sdtMyConnections.Rows(0)("ConnName") = "   "
+                              ' Runs inside the loop of the message box that a blank name brings up, and closes it.
+                              dialog.BeginInvoke(Sub() Application.OpenForms(Application.OpenForms.Count - 1).Close())
                               dialog.BtnConnect.PerformClick()
                               stillOpen = dialog.Visible AndAlso dialog.DialogResult = DialogResult.None
                               dialog.Close()
