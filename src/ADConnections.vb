@@ -35,7 +35,7 @@ Public Class ADConnections
             Case Keys.Enter
                 ' Compares the exact type name only, so subclasses such as MaskedTextBox are not
                 ' converted to Tab.
-                Dim mycontrol As String = Me.ActiveControl?.GetType.Name.Trim.ToString.ToUpper
+                Dim mycontrol As String = Me.ActiveControl?.GetType.Name.Trim.ToUpper
                 If mycontrol = "TextBox".ToUpper Then
                     SendKeys.Send("{tab}")
                     Return True
@@ -61,9 +61,9 @@ Public Class ADConnections
 
     End Function
 
-    Private Sub ADLogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub ADConnections_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim myVersion As String = ""
-        Dim filename As String = Me.[GetType]().Assembly.GetName().Name
+        Dim filename As String = Me.GetType().Assembly.GetName().Name
         filename += ".dll"
         ' If the DLL is not found, the title ends with an empty version.
         If System.IO.File.Exists(sComponentPath & "\" & filename) Then
