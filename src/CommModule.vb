@@ -13,14 +13,13 @@ Module CommModule
     End Function
     Function DecText(ByVal mtext) As String
         Dim i As Integer
-        Dim mLen As Integer
         DecText = ""
         For i = 1 To mtext.ToString.Length
             DecText &= Chr(Asc(Mid(mtext, i, 1)) - 10)
         Next
     End Function
     Function EncText(ByVal mtext) As String
-        Dim i As Integer, mLen As Integer
+        Dim i As Integer
 
         EncText = ""
         For i = 1 To mtext.ToString.Length
@@ -58,7 +57,7 @@ Module CommModule
         Next
     End Function
     Function GetElement(ByVal m_string As String, ByVal m_elementfm As String, ByVal m_elementto As String) As String
-        Dim w_start As [Decimal], w_len As [Decimal], w_end As [Decimal]
+        Dim w_start As Decimal, w_len As Decimal, w_end As Decimal
 
         If IsDBNull(m_string) Or IsDBNull(m_elementfm) Or IsDBNull(m_elementto) Then
             Return ""
@@ -82,9 +81,7 @@ Module CommModule
         If w_end < w_start Then
             Return ""
         End If
-        Dim RetStr As String = ""
-        RetStr = Mid(m_string, ToInt32(w_start), ToInt32(w_len))
-        Return RetStr
+        Return Mid(m_string, ToInt32(w_start), ToInt32(w_len))
     End Function
 
 End Module
