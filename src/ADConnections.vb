@@ -148,17 +148,12 @@ Public Class ADConnections
             Exit Sub
         End If
 
-        ' Cleared first so a null name in the current row ends in the message below. A blank
-        ' non-null name gets the same message and also leaves this empty.
+        ' Cleared first so a null or blank name in the current row ends in the message below.
         sConnFileName = ""
 
         If GridFind.RowCount > 0 Then
             If GridFind.CurrentRow.Index >= 0 Then
                 If Not IsDBNull(GridFind.CurrentRow.Cells("connname").Value) Then
-                    If Len(Trim(GridFind.CurrentRow.Cells("connname").Value)) <= 0 Then
-                        MsgBox("Invalid Selection .............")
-                        Exit Sub
-                    End If
                     sConnFileName = Trim(GridFind.CurrentRow.Cells("connname").Value)
                 End If
             End If
